@@ -1,0 +1,3 @@
+Module Common
+    Public Const maxLength As Integer = 250
+End Module
