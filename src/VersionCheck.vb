@@ -21,6 +21,9 @@ Public Class VersionCheck
             Dim reader As New StreamReader(response.GetResponseStream)
 
             Dim Version As String = reader.ReadLine
+            ' An open response holds one of the two connections allowed to the host, and a third
+            ' check would wait for one until it timed out.
+            response.Close()
 
             Return Version
         Catch

@@ -235,6 +235,8 @@ Partial Class frmkNoxConfig
         '
         Me.imgImages.ImageSize = New System.Drawing.Size(16, 16)
         Me.imgImages.ImageStream = CType(resources.GetObject("imgImages.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        ' The button art is missing: four blank placeholders keep ImageIndex 0 to 3 valid.
+        Me.imgImages.Images.AddStrip(New System.Drawing.Bitmap(64, 16))
         Me.imgImages.TransparentColor = System.Drawing.Color.Transparent
         '
         'btnPropertyDelete

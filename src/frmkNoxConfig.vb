@@ -60,6 +60,8 @@ Public Class frmkNoxConfig
         cmTypes = Me.BindingContext(types)
         cmTypes.Current.ItemTypeProperties.Sort(revkNoxItemTypePropertySort)
         cmTypeProperties = Me.BindingContext(cmTypes.Current.ItemTypeProperties)
+        ' The list was bound before the sort, so it shows the sorted order only once refreshed.
+        cmTypeProperties.Refresh()
 
         'Page 3 - Quick Access Items
         SetupQuickAccess()
@@ -157,7 +159,11 @@ Public Class frmkNoxConfig
     Private Sub btnTypeDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTypeDelete.Click
         ' Removes through the manager's list so the combo and the property list update together.
         ' SetDeleteButton keeps this disabled for the default type.
-        cmTypes.List.Remove(cboItemTypes.SelectedItem)
+        Dim deleted As Object = cboItemTypes.SelectedItem
+        ' The manager cannot refresh while its position lies past the end of the list, so the last
+        ' type first hands the position to the one before it.
+        If cmTypes.Position = cmTypes.Count - 1 Then cmTypes.Position -= 1
+        cmTypes.List.Remove(deleted)
         cmTypes.Refresh()
         lstTypeProperties.DisplayMember = "DisplayMember"
     End Sub
@@ -168,6 +174,8 @@ Public Class frmkNoxConfig
         ' every type change, or refreshes and PositionChanged would still follow the previous
         ' type.
         cmTypeProperties = Me.BindingContext(cmTypes.Current.ItemTypeProperties)
+        ' Up and Down take the list index as the sort order, so the list must be in that order.
+        cmTypes.Current.ItemTypeProperties.Sort(revkNoxItemTypePropertySort)
         cmTypeProperties.Refresh()
         SetDeleteButton()
     End Sub
@@ -250,8 +258,9 @@ Public Class frmkNoxConfig
         SetupDefaultTypeList()
     End Sub
 
-    Private Sub cboDefaultType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        SetDefaultType(cboDefaultType.SelectedItem.GUID)
+    Private Sub cboDefaultType_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboDefaultType.SelectedIndexChanged
+        ' SetupDefaultTypeList clears the combo first, which leaves nothing selected.
+        If cboDefaultType.SelectedItem IsNot Nothing Then SetDefaultType(cboDefaultType.SelectedItem.GUID)
     End Sub
 
     ''' <summary>

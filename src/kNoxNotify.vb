@@ -58,8 +58,8 @@ Public Class kNoxNotify
     End Property
 
     Public Sub UpdateTray(ByVal CurrentItem As kNoxItem, ByVal QuickAccessItems As ArrayList, ByVal PasswordInTray As Boolean)
-        UpdateTray(CurrentItem, QuickAccessItems)
         _passwordInTray = PasswordInTray
+        UpdateTray(CurrentItem, QuickAccessItems)
     End Sub
 
     Public Sub UpdateTray(ByVal CurrentItem As kNoxItem, ByVal QuickAccessItems As ArrayList)
