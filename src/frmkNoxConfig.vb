@@ -180,6 +180,11 @@ Public Class frmkNoxConfig
         SetDeleteButton()
     End Sub
 
+    Private Sub cmTypes_ItemChanged(ByVal sender As Object, ByVal e As ItemChangedEventArgs) Handles cmTypes.ItemChanged
+        ' Refilled after a refresh, the combo shows no type until it is selected again.
+        cboItemTypes.SelectedIndex = cmTypes.Position
+    End Sub
+
     Public Sub SetDeleteButton()
         'Enable the delete button only if the current item is not the default type
         If cmTypes.Current.IsDefaultType = True Then

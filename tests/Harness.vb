@@ -36,6 +36,12 @@ Friend Class Harness
         Return Data.ItemTypes.Cast(Of kNoxItemType).Single(Function(t) t.TypeName = typeName)
     End Function
 
+    ''' <summary>Adds an item of the given type through the window, as New Item does after OK.</summary>
+    Public Function AddItem(ByVal title As String, ByVal typeName As String) As kNoxItem
+        AddItem = New kNoxItem With {.Title = title, .Properties = ItemType(typeName).ToItemProperties}
+        Window.AddItem(AddItem)
+    End Function
+
     ''' <summary>The shown property rows, top to bottom.</summary>
     Public Function Rows() As kNoxPropertyPanel()
         Return Window.pnlProperties.Controls.Cast(Of kNoxPropertyPanel).Reverse.ToArray
@@ -53,10 +59,6 @@ Friend Class Harness
     Public Shared Sub Raise(ByVal control As Control, ByVal method As String)
         GetType(Control).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, New Object() {EventArgs.Empty})
     End Sub
-
-    Public Shared Function ReadData(ByVal folder As String) As kNox
-        Return kNox.GetSettings(folder)
-    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Window.Dispose()

@@ -44,8 +44,7 @@ Public Class MainWindowTests
     <Fact>
     Public Sub TrayQuickAccessSelectsItemInWindow()
         Using h As New Harness
-            Dim mail As New kNoxItem With {.Title = "Mail", .Properties = h.ItemType("Username").ToItemProperties}
-            h.Window.AddItem(mail)
+            Dim mail As kNoxItem = h.AddItem("Mail", "Username")
             h.Window.lstItems.SelectedIndex = 1
             h.Data.QuickAccess.Add(mail.GUID)
             h.Notify.UpdateTray(h.Data.Items(1), h.Data.QuickAccessItems)
@@ -81,15 +80,14 @@ Public Class MainWindowTests
             Assert.Equal("Mail", h.Window.lstItems.SelectedItem.Title)
             Assert.Equal(h.ItemType("Username").GUID, dlg.NewkNoxItem.ItemType)
             Assert.Equal({"Username:", "Password:"}, h.Rows.Select(Function(r) r.kNoxItemProperty.Title))
-            Assert.Equal(2, Harness.ReadData(h.Folder).Items.Count)
+            Assert.Equal(2, kNox.GetSettings(h.Folder).Items.Count)
         End Using
     End Sub
 
     <Fact>
     Public Sub DeletedQuickAccessItemLeavesListAndTrayMenu()
         Using h As New Harness
-            Dim mail As New kNoxItem With {.Title = "Mail", .Properties = h.ItemType("Username").ToItemProperties}
-            h.Window.AddItem(mail)
+            Dim mail As kNoxItem = h.AddItem("Mail", "Username")
             h.Data.QuickAccess.Add(mail.GUID)
 
             h.Window.DeleteItem(mail)
@@ -97,7 +95,7 @@ Public Class MainWindowTests
             Assert.Empty(h.Data.QuickAccess)
             Assert.Equal("TalteVik", h.Window.lstItems.SelectedItem.Title)
             Assert.DoesNotContain("Mail", h.TrayMenu)
-            Assert.Equal("TalteVik", Harness.ReadData(h.Folder).Items.Cast(Of kNoxItem).Single.Title)
+            Assert.Equal("TalteVik", kNox.GetSettings(h.Folder).Items.Cast(Of kNoxItem).Single.Title)
         End Using
     End Sub
 
@@ -117,7 +115,7 @@ Public Class MainWindowTests
             End Using
             Assert.True(installed.RemovableMedia)
             Assert.Equal(target, installed.FilePath)
-            Assert.Equal(h.Data.Items(0).GUID, Harness.ReadData(target).Items.Cast(Of kNoxItem).Single.GUID)
+            Assert.Equal(h.Data.Items(0).GUID, kNox.GetSettings(target).Items.Cast(Of kNoxItem).Single.GUID)
             Assert.False(h.Config.RemovableMedia)
             IO.Directory.Delete(target, True)
         End Using

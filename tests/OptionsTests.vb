@@ -30,7 +30,7 @@ Public Class OptionsTests
             Apply(h, dlg)
 
             Assert.Equal({"Web Site:", "Product ID:", "Login:", "Password:", "PIN:"}, h.Rows.Select(Function(r) r.kNoxItemProperty.Title))
-            Dim saved As kNoxItem = Harness.ReadData(h.Folder).Items(0)
+            Dim saved As kNoxItem = kNox.GetSettings(h.Folder).Items(0)
             Assert.Equal({"Web Site:", "Product ID:", "Login:", "Password:", "PIN:"}, saved.Properties.Cast(Of kNoxItemProperty).OrderBy(Function(p) p.SortOrder).Select(Function(p) p.Title))
         End Using
     End Sub
@@ -42,6 +42,7 @@ Public Class OptionsTests
             dlg.tabOptions.SelectedTab = dlg.tabItemTypes
             dlg.cboItemTypes.SelectedItem = DialogType(dlg, "Software")
             dlg.btnTypeDelete.PerformClick()
+            Assert.Equal("Password", dlg.cboItemTypes.SelectedItem.TypeName)
 
             Apply(h, dlg)
 
@@ -132,7 +133,7 @@ Public Class OptionsTests
     Public Sub OverwriteSavesTheDataInTheNewFolder()
         Using h As New Harness
             Dim other As String = ApplyWithDataAlreadyIn(h, frmDataFileManagement.DataFileOptionTypes.Overwrite)
-            Assert.Equal("TalteVik", Harness.ReadData(other).Items(0).Title)
+            Assert.Equal("TalteVik", kNox.GetSettings(other).Items(0).Title)
             Assert.Equal(other, kNoxConfig.GetSettings().FilePath)
         End Using
     End Sub
@@ -141,9 +142,9 @@ Public Class OptionsTests
     Public Sub UseExistingKeepsThatFileForTheNextStart()
         Using h As New Harness
             Dim other As String = ApplyWithDataAlreadyIn(h, frmDataFileManagement.DataFileOptionTypes.UseExisting)
-            Assert.Equal("Existing", Harness.ReadData(other).Items(0).Title)
+            Assert.Equal("Existing", kNox.GetSettings(other).Items(0).Title)
             Assert.Equal(other, kNoxConfig.GetSettings().FilePath)
-            Assert.Null(Harness.ReadData(h.Folder))
+            Assert.Null(kNox.GetSettings(h.Folder))
         End Using
     End Sub
 
@@ -151,9 +152,9 @@ Public Class OptionsTests
     Public Sub CancelKeepsTheOldFolder()
         Using h As New Harness
             Dim other As String = ApplyWithDataAlreadyIn(h, frmDataFileManagement.DataFileOptionTypes.Cancel)
-            Assert.Equal("Existing", Harness.ReadData(other).Items(0).Title)
+            Assert.Equal("Existing", kNox.GetSettings(other).Items(0).Title)
             Assert.Equal(h.Folder, kNoxConfig.GetSettings().FilePath)
-            Assert.Equal("TalteVik", Harness.ReadData(h.Folder).Items(0).Title)
+            Assert.Equal("TalteVik", kNox.GetSettings(h.Folder).Items(0).Title)
         End Using
     End Sub
 #End Region
