@@ -57,6 +57,20 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub TrayExitSavesDataAndSettings()
+        Using h As New Harness
+            h.Row("Username:").Text = "bob"
+            Harness.Raise(h.Row("Username:"), "OnLeave")
+
+            h.Tray.ContextMenu.MenuItems.Cast(Of MenuItem).Last.PerformClick()
+
+            Dim saved As kNoxItem = kNox.GetSettings(h.Folder).Items(0)
+            Assert.Equal("bob", saved.Properties.Cast(Of kNoxItemProperty).Single(Function(p) p.Title = "Username:").Data)
+            Assert.Equal(h.Folder, kNoxConfig.GetSettings().FilePath)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ClosingTheWindowOnlyHidesIt()
         Using h As New Harness
             h.Window.Close()

@@ -2,7 +2,17 @@ Imports System.Net
 Imports System.Net.Sockets
 Imports System.Threading
 
-Public Class VersionCheckTests
+Public Class AboutTests
+
+    <Fact>
+    Public Sub AboutShowsTheVersionAndItsImages()
+        Using about As New frmAbout
+            about.Show()
+            Assert.EndsWith(" !! BETA !!", about.lblBuild.Text)
+            Assert.NotNull(about.PictureBox1.Image)
+            Assert.NotNull(about.picPayPal.Image)
+        End Using
+    End Sub
 
     ''' <summary>Points the program's HTTP requests at a proxy on this machine's given port.</summary>
     Private Shared Function CheckThrough(ByVal port As Integer) As String
