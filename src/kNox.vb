@@ -102,10 +102,9 @@ Public Class kNox
         Try
             'create the XmlSerializer and fire the file
             Dim mySerializer As XmlSerializer = New XmlSerializer(GetType(kNox))
-            Dim settings As New StreamReader(SettingsFile)
-
-            GetSettings = mySerializer.Deserialize(settings)
-            settings.Close()
+            Using settings As New StreamReader(SettingsFile)
+                GetSettings = mySerializer.Deserialize(settings)
+            End Using
         Catch ex As FileNotFoundException
             'first run
             Return Nothing
@@ -461,10 +460,10 @@ Public Class kNoxConfig
         Try
             'create the XmlSerializer and fire the file
             Dim mySerializer As XmlSerializer = New XmlSerializer(GetType(kNoxConfig))
-            Dim settings As New StreamReader(KnConfigFile)
-
-            Dim Config As kNoxConfig = mySerializer.Deserialize(settings)
-            settings.Close()
+            Dim Config As kNoxConfig
+            Using settings As New StreamReader(KnConfigFile)
+                Config = mySerializer.Deserialize(settings)
+            End Using
 
             If Config.RemovableMedia Then
                 'use current location as filepath
@@ -705,7 +704,7 @@ Public Class kNoxItemCustomProperty
         Get
             Dim sTitle As String = Title & ":"
 
-            sTitle = sTitle.PadRight(40 - sTitle.Length)
+            sTitle = sTitle.PadRight(40)
 
             Return sTitle & vbTab & Value
         End Get

@@ -72,7 +72,7 @@ Public Class kNoxNotify
 
     Private Function CreateTrayText()
         Dim pass As String
-        If _passwordInTray Then
+        If _passwordInTray OrElse _hidePasswordInTray Then
             pass = ""
         Else
             ' Only the first Password property is shown; the GoTo leaves the loop as soon as one

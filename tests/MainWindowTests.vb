@@ -42,6 +42,21 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub CustomPropertiesShowTitlesInOneColumn()
+        Using h As New Harness
+            Dim item As New kNoxItem With {.Title = "Bank", .Properties = h.ItemType("Password").ToItemProperties}
+            item.CustomProperties.Add(New kNoxItemCustomProperty("PIN", "1234"))
+            ' The custom property dialog takes titles of up to 40 characters.
+            item.CustomProperties.Add(New kNoxItemCustomProperty(New String("x"c, 40), "5678"))
+
+            h.Window.AddItem(item)
+
+            Dim list As ListBox = h.Window.lstCustomProperties
+            Assert.Equal({"PIN:" & New String(" "c, 36) & vbTab & "1234", New String("x"c, 40) & ":" & vbTab & "5678"}, list.Items.Cast(Of Object).Select(Function(p) list.GetItemText(p)))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TrayQuickAccessSelectsItemInWindow()
         Using h As New Harness
             Dim mail As kNoxItem = h.AddItem("Mail", "Username")

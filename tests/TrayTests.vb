@@ -22,6 +22,10 @@ Public Class TrayTests
 
         _notify.UpdateTray(_item, _data.QuickAccessItems, False)
         Assert.Equal("kNox" & vbCrLf & "TalteVik" & vbLf & "Password: pw", _tray.Text)
+
+        _notify.HidePasswordInTray = True
+        _notify.UpdateTray(_item, _data.QuickAccessItems)
+        Assert.Equal("kNox" & vbCrLf & "TalteVik", _tray.Text)
     End Sub
 
     <Fact>
