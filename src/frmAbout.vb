@@ -30,11 +30,13 @@ Public Class frmAbout
 
         newVersion = checker.GetVersion
         ' Any non-empty result that differs from ProductVersion counts as new; an empty result
-        ' gets the "latest version" message.
+        ' means the check failed.
         If newVersion <> Application.ProductVersion And newVersion <> "" Then
             If MessageBox.Show("New version available. Visit Brightwave Labs?", "New Version", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
                 System.Diagnostics.Process.Start("http://www.brightwave.example/products/kNox.aspx")
             End If
+        ElseIf newVersion = "" Then
+            MessageBox.Show("Could not check for a new version", "New Version", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         Else
             MessageBox.Show("You have the latest version", "New Version", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If

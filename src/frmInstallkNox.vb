@@ -13,9 +13,9 @@ Public Class frmInstallkNox
 
         FolderD.ShowNewFolderButton = True
 
-        FolderD.ShowDialog()
-
-        txtPath.Text = FolderD.SelectedPath
+        If FolderD.ShowDialog() = DialogResult.OK Then
+            txtPath.Text = FolderD.SelectedPath
+        End If
 
     End Sub
 

@@ -94,11 +94,11 @@ Public Class kNoxPropertyPanel
                     Me.Controls.Add(propConfirm)
                 End If
                 propTextbox.Tag = "Enter a " & _kNoxItemProperty.Title.TrimEnd(":"c)
-                ' PasswordChange acts only after the box has been entered, so text set before the
-                ' user enters it asks for no confirmation.
+                ' PasswordChange acts only between entering and leaving the box, so text set while
+                ' the user is not in it asks for no confirmation.
                 AddHandler propTextbox.TextChanged, AddressOf PasswordChange
                 AddHandler propTextbox.Enter, AddressOf PasswordEnter
-                AddHandler propTextbox.Enter, AddressOf PasswordLeave
+                AddHandler propTextbox.Leave, AddressOf PasswordLeave
                 AddHandler propConfirm.TextChanged, AddressOf ConfirmChange
                 AddHandler propConfirm.Validating, AddressOf ConfirmValidating
                 AddHandler propConfirm.Validated, AddressOf ConfirmValidated
@@ -183,7 +183,7 @@ Public Class kNoxPropertyPanel
         confirmPassword = True
     End Sub
     Private Sub PasswordLeave(ByVal sender As Object, ByVal e As EventArgs)
-        confirmPassword = True
+        confirmPassword = False
     End Sub
 
     'When leaving password confirm box, check that the passwords match
