@@ -16,7 +16,7 @@ Partial Class frmDataFileManagement
     Friend WithEvents lblDataFile As System.Windows.Forms.Label
     Friend WithEvents btnOverwrite As System.Windows.Forms.Button
     Friend WithEvents btnUseNew As System.Windows.Forms.Button
-    Friend WithEvents Button3 As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
 
     'Required by the Windows Form Designer
     Private components As System.ComponentModel.IContainer
@@ -29,7 +29,7 @@ Partial Class frmDataFileManagement
         Me.lblDataFile = New System.Windows.Forms.Label
         Me.btnOverwrite = New System.Windows.Forms.Button
         Me.btnUseNew = New System.Windows.Forms.Button
-        Me.Button3 = New System.Windows.Forms.Button
+        Me.btnCancel = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
         'lblDataFile
@@ -55,20 +55,20 @@ Partial Class frmDataFileManagement
         Me.btnUseNew.TabIndex = 2
         Me.btnUseNew.Text = "Use Existing"
         '
-        'Button3
+        'btnCancel
         '
-        Me.Button3.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.Button3.Location = New System.Drawing.Point(248, 136)
-        Me.Button3.Name = "Button3"
-        Me.Button3.TabIndex = 3
-        Me.Button3.Text = "Cancel"
+        Me.btnCancel.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnCancel.Location = New System.Drawing.Point(248, 136)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.TabIndex = 3
+        Me.btnCancel.Text = "Cancel"
         '
         'frmDataFileManagement
         '
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.ClientSize = New System.Drawing.Size(394, 173)
         Me.ControlBox = False
-        Me.Controls.Add(Me.Button3)
+        Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnUseNew)
         Me.Controls.Add(Me.btnOverwrite)
         Me.Controls.Add(Me.lblDataFile)

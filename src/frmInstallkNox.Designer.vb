@@ -13,7 +13,7 @@ Partial Class frmInstallkNox
         End If
         MyBase.Dispose(disposing)
     End Sub
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents lblInstallPath As System.Windows.Forms.Label
     Friend WithEvents btnBrowse As System.Windows.Forms.Button
     Friend WithEvents txtPath As System.Windows.Forms.TextBox
     Friend WithEvents btnCancel As System.Windows.Forms.Button
@@ -27,20 +27,20 @@ Partial Class frmInstallkNox
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.lblInstallPath = New System.Windows.Forms.Label
         Me.txtPath = New System.Windows.Forms.TextBox
         Me.btnBrowse = New System.Windows.Forms.Button
         Me.btnOK = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
         Me.SuspendLayout()
         '
-        'Label1
+        'lblInstallPath
         '
-        Me.Label1.Location = New System.Drawing.Point(16, 16)
-        Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(64, 16)
-        Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Install Path:"
+        Me.lblInstallPath.Location = New System.Drawing.Point(16, 16)
+        Me.lblInstallPath.Name = "lblInstallPath"
+        Me.lblInstallPath.Size = New System.Drawing.Size(64, 16)
+        Me.lblInstallPath.TabIndex = 0
+        Me.lblInstallPath.Text = "Install Path:"
         '
         'txtPath
         '
@@ -85,7 +85,7 @@ Partial Class frmInstallkNox
         Me.Controls.Add(Me.btnOK)
         Me.Controls.Add(Me.btnBrowse)
         Me.Controls.Add(Me.txtPath)
-        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.lblInstallPath)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Name = "frmInstallkNox"
         Me.ShowInTaskbar = False

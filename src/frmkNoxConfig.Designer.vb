@@ -20,7 +20,7 @@ Partial Class frmkNoxConfig
     Friend WithEvents tabItemTypes As System.Windows.Forms.TabPage
     Friend WithEvents cboItemTypes As System.Windows.Forms.ComboBox
     Friend WithEvents btnTypeAdd As System.Windows.Forms.Button
-    Friend WithEvents btTypeRename As System.Windows.Forms.Button
+    Friend WithEvents btnTypeRename As System.Windows.Forms.Button
     Friend WithEvents btnTypeDelete As System.Windows.Forms.Button
     Friend WithEvents grpItemTypes As System.Windows.Forms.GroupBox
     Friend WithEvents grpProperties As System.Windows.Forms.GroupBox
@@ -44,7 +44,7 @@ Partial Class frmkNoxConfig
     Friend WithEvents btnLeft As System.Windows.Forms.Button
     Friend WithEvents btnRight As System.Windows.Forms.Button
     Friend WithEvents lstkNoxItems As System.Windows.Forms.ListBox
-    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents grpQuickAccess As System.Windows.Forms.GroupBox
     Friend WithEvents lstQuickAccess As System.Windows.Forms.ListBox
     'NOTE: The following procedure is required by the Windows Form Designer
     'It can be modified using the Windows Form Designer.  
@@ -74,11 +74,11 @@ Partial Class frmkNoxConfig
         Me.btnUp = New System.Windows.Forms.Button
         Me.grpItemTypes = New System.Windows.Forms.GroupBox
         Me.btnTypeDelete = New System.Windows.Forms.Button
-        Me.btTypeRename = New System.Windows.Forms.Button
+        Me.btnTypeRename = New System.Windows.Forms.Button
         Me.btnTypeAdd = New System.Windows.Forms.Button
         Me.cboItemTypes = New System.Windows.Forms.ComboBox
         Me.tabQuickAccess = New System.Windows.Forms.TabPage
-        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.grpQuickAccess = New System.Windows.Forms.GroupBox
         Me.lstQuickAccess = New System.Windows.Forms.ListBox
         Me.btnLeft = New System.Windows.Forms.Button
         Me.btnRight = New System.Windows.Forms.Button
@@ -92,7 +92,7 @@ Partial Class frmkNoxConfig
         Me.grpProperties.SuspendLayout()
         Me.grpItemTypes.SuspendLayout()
         Me.tabQuickAccess.SuspendLayout()
-        Me.GroupBox1.SuspendLayout()
+        Me.grpQuickAccess.SuspendLayout()
         Me.grpkNoxItems.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -285,7 +285,7 @@ Partial Class frmkNoxConfig
         'grpItemTypes
         '
         Me.grpItemTypes.Controls.Add(Me.btnTypeDelete)
-        Me.grpItemTypes.Controls.Add(Me.btTypeRename)
+        Me.grpItemTypes.Controls.Add(Me.btnTypeRename)
         Me.grpItemTypes.Controls.Add(Me.btnTypeAdd)
         Me.grpItemTypes.Controls.Add(Me.cboItemTypes)
         Me.grpItemTypes.FlatStyle = System.Windows.Forms.FlatStyle.System
@@ -304,13 +304,13 @@ Partial Class frmkNoxConfig
         Me.btnTypeDelete.TabIndex = 6
         Me.btnTypeDelete.Text = "Delete"
         '
-        'btTypeRename
+        'btnTypeRename
         '
-        Me.btTypeRename.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.btTypeRename.Location = New System.Drawing.Point(200, 56)
-        Me.btTypeRename.Name = "btTypeRename"
-        Me.btTypeRename.TabIndex = 5
-        Me.btTypeRename.Text = "Rename"
+        Me.btnTypeRename.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.btnTypeRename.Location = New System.Drawing.Point(200, 56)
+        Me.btnTypeRename.Name = "btnTypeRename"
+        Me.btnTypeRename.TabIndex = 5
+        Me.btnTypeRename.Text = "Rename"
         '
         'btnTypeAdd
         '
@@ -331,7 +331,7 @@ Partial Class frmkNoxConfig
         'tabQuickAccess
         '
         Me.tabQuickAccess.BackColor = System.Drawing.Color.White
-        Me.tabQuickAccess.Controls.Add(Me.GroupBox1)
+        Me.tabQuickAccess.Controls.Add(Me.grpQuickAccess)
         Me.tabQuickAccess.Controls.Add(Me.btnLeft)
         Me.tabQuickAccess.Controls.Add(Me.btnRight)
         Me.tabQuickAccess.Controls.Add(Me.grpkNoxItems)
@@ -341,16 +341,16 @@ Partial Class frmkNoxConfig
         Me.tabQuickAccess.TabIndex = 2
         Me.tabQuickAccess.Text = "Quick Access"
         '
-        'GroupBox1
+        'grpQuickAccess
         '
-        Me.GroupBox1.Controls.Add(Me.lstQuickAccess)
-        Me.GroupBox1.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.GroupBox1.Location = New System.Drawing.Point(280, 8)
-        Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(208, 384)
-        Me.GroupBox1.TabIndex = 10
-        Me.GroupBox1.TabStop = False
-        Me.GroupBox1.Text = "Quick Access"
+        Me.grpQuickAccess.Controls.Add(Me.lstQuickAccess)
+        Me.grpQuickAccess.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.grpQuickAccess.Location = New System.Drawing.Point(280, 8)
+        Me.grpQuickAccess.Name = "grpQuickAccess"
+        Me.grpQuickAccess.Size = New System.Drawing.Size(208, 384)
+        Me.grpQuickAccess.TabIndex = 10
+        Me.grpQuickAccess.TabStop = False
+        Me.grpQuickAccess.Text = "Quick Access"
         '
         'lstQuickAccess
         '
@@ -441,7 +441,7 @@ Partial Class frmkNoxConfig
         Me.grpProperties.ResumeLayout(False)
         Me.grpItemTypes.ResumeLayout(False)
         Me.tabQuickAccess.ResumeLayout(False)
-        Me.GroupBox1.ResumeLayout(False)
+        Me.grpQuickAccess.ResumeLayout(False)
         Me.grpkNoxItems.ResumeLayout(False)
         Me.ResumeLayout(False)
 

@@ -36,7 +36,7 @@ Public Class frmkNoxConfig
         Me.quickAccess = quickAccess
     End Sub
 
-    Private Sub uikNoxConfig_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmkNoxConfig_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'Page 1
         txtFileLocation.DataBindings.Add("Text", config, "FilePath")
         chkHidePassword.DataBindings.Add("Checked", config, "HidePassword")
@@ -135,7 +135,7 @@ Public Class frmkNoxConfig
         Me.Close()
     End Sub
 
-    Private Sub btTypeRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btTypeRename.Click
+    Private Sub btTypeRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTypeRename.Click
         Dim dlg As frmkNoxItemType
         dlg = New frmkNoxItemType(cmTypes.Current)
         dlg.ShowDialog()

@@ -27,7 +27,7 @@ Public Class frmkNoxItemType
 
     End Sub
 
-    Private Sub frmkNoxItemTypeAdd_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmkNoxItemType_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
     End Sub
 
