@@ -14,9 +14,9 @@ Public Class VersionCheck
         Try
             Dim URL As String = "http://www.taltevik.com/versions/kNox/beta.ver"
 
-            Dim quoteRequest As HttpWebRequest = DirectCast(WebRequest.Create(URL), HttpWebRequest)
+            Dim request As HttpWebRequest = DirectCast(WebRequest.Create(URL), HttpWebRequest)
 
-            Dim response As WebResponse = quoteRequest.GetResponse
+            Dim response As WebResponse = request.GetResponse
 
             Dim reader As New StreamReader(response.GetResponseStream)
 

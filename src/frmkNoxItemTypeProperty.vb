@@ -14,13 +14,13 @@ Public Class frmkNoxItemTypeProperty
 
     End Sub
 
-    Public Sub New(ByRef itemType As kNoxItemTypeProperty)
+    Public Sub New(ByRef itemTypeProperty As kNoxItemTypeProperty)
         MyBase.New()
         InitializeComponent()
 
         'Edit mode
 
-        NewItemTypeProperty = itemType
+        NewItemTypeProperty = itemTypeProperty
         ' Setting the title fires TextChanged, which enables OK for a non-empty title.
         txtTitle.Text = NewItemTypeProperty.Title
         EditMode = True

@@ -344,10 +344,10 @@ Public Class kNox
             .Properties = itemType.ToItemProperties
         End With
 
-        For Each propSettingp As kNoxItemProperty In nItem.Properties
-            Select Case propSettingp.PropertyType
+        For Each itemProperty As kNoxItemProperty In nItem.Properties
+            Select Case itemProperty.PropertyType
                 Case kNoxItemTypeProperty.PropertyTypes.URL
-                    propSettingp.Data = "http://www.taltevik.com"
+                    itemProperty.Data = "http://www.taltevik.com"
             End Select
         Next
 
@@ -1060,9 +1060,9 @@ Public Class kNoxItemTypePropertySorter
     Implements System.Collections.IComparer
 
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements System.Collections.IComparer.Compare
-        Dim str1 As Integer = x.SortOrder
-        Dim str2 As Integer = y.SortOrder
-        Return str2 - str1
+        Dim order1 As Integer = x.SortOrder
+        Dim order2 As Integer = y.SortOrder
+        Return order2 - order1
 
     End Function
 
@@ -1072,9 +1072,9 @@ Public Class RevkNoxItemTypePropertySorter
     Implements System.Collections.IComparer
 
     Public Function Compare(ByVal x As Object, ByVal y As Object) As Integer Implements System.Collections.IComparer.Compare
-        Dim str1 As Integer = x.SortOrder
-        Dim str2 As Integer = y.SortOrder
-        Return str1 - str2
+        Dim order1 As Integer = x.SortOrder
+        Dim order2 As Integer = y.SortOrder
+        Return order1 - order2
     End Function
 
 End Class

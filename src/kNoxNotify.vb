@@ -16,7 +16,7 @@ Public Class kNoxNotify
     Private WithEvents _trayIcon As NotifyIcon
     Private _hidePasswordInTray As Boolean
     Private _currentItem As kNoxItem
-    Private _passwordInTray As Boolean
+    Private _hidePassword As Boolean
     Private _kNoxOM As kNox
 
 
@@ -57,8 +57,8 @@ Public Class kNoxNotify
         End Get
     End Property
 
-    Public Sub UpdateTray(ByVal CurrentItem As kNoxItem, ByVal QuickAccessItems As ArrayList, ByVal PasswordInTray As Boolean)
-        _passwordInTray = PasswordInTray
+    Public Sub UpdateTray(ByVal CurrentItem As kNoxItem, ByVal QuickAccessItems As ArrayList, ByVal HidePassword As Boolean)
+        _hidePassword = HidePassword
         UpdateTray(CurrentItem, QuickAccessItems)
     End Sub
 
@@ -72,7 +72,7 @@ Public Class kNoxNotify
 
     Private Function CreateTrayText()
         Dim pass As String
-        If _passwordInTray OrElse _hidePasswordInTray Then
+        If _hidePassword OrElse _hidePasswordInTray Then
             pass = ""
         Else
             ' Only the first Password property is shown; the GoTo leaves the loop as soon as one

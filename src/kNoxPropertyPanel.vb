@@ -21,7 +21,7 @@ Public Class kNoxPropertyPanel
     ''' <summary>
     ''' Used as the right-hand gap, so the text box ends 15 pixels short of the panel edge.
     ''' </summary>
-    Private Const propTextBoxLeft As Integer = 15
+    Private Const propTextBoxRightGap As Integer = 15
 
     Public Sub New(ByVal itemProperty As kNoxItemProperty, ByVal HidePassword As Boolean, ByRef kNoxError As ErrorProvider)
         _kNoxItemProperty = itemProperty
@@ -56,7 +56,7 @@ Public Class kNoxPropertyPanel
             .Name = _kNoxItemProperty.Title
             ' 100 + 5 + 10 puts the text box at 115, the same left edge the confirm box uses.
             .Left = propLabelWidth + propLeft + 10
-            .Width = Me.Width - propTextbox.Left - propTextBoxLeft
+            .Width = Me.Width - propTextbox.Left - propTextBoxRightGap
             .Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right
             .MaxLength = 250
             ' The GUID lets LeaveProperty listeners tell which property the box belongs to.
@@ -82,7 +82,7 @@ Public Class kNoxPropertyPanel
                     With propConfirm
                         .Enabled = False
                         .Left = 115
-                        .Width = Me.Width - propTextbox.Left - propTextBoxLeft
+                        .Width = Me.Width - propTextbox.Left - propTextBoxRightGap
                         .Top = panHeight
                         .Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right
                         .AutoSize = True
