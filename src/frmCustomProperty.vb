@@ -28,7 +28,7 @@ Public Class frmCustomProperty
     End Sub
 
     Private Sub frmCustomProperty_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Me.txtValue.MaxLength = 250
+        Me.txtValue.MaxLength = maxLength
     End Sub
 
     ''' <summary>

@@ -25,7 +25,7 @@ Public Class frmkNoxConfig
         ' _kNox.ItemTypes.
         Dim types As New ArrayList
         For Each t In _kNox.ItemTypes
-            types.Add(DirectCast(t.Clone, kNoxItemType))
+            types.Add(t.Clone)
         Next
 
         ''Hold a reference to the user's config
@@ -253,7 +253,7 @@ Public Class frmkNoxConfig
         End With
 
         ' An empty path leaves the stored location unchanged.
-        If FolderBrowser.SelectedPath <> "" = True Then
+        If FolderBrowser.SelectedPath <> "" Then
             config.FilePath = FolderBrowser.SelectedPath
             txtFileLocation.Text = FolderBrowser.SelectedPath
         End If

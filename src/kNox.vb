@@ -1026,7 +1026,7 @@ Public Class kNoxItemTypeProperty
 
     Public ReadOnly Property DisplayMember()
         Get
-            Return _title.Trim(":") & " (" & [Enum].Parse(GetType(PropertyTypes), _propertyType).ToString & ") "
+            Return _title.Trim(":") & " (" & _propertyType.ToString & ") "
         End Get
     End Property
 

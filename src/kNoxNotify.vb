@@ -70,7 +70,7 @@ Public Class kNoxNotify
     End Sub
 
 
-    Private Function CreateTrayText()
+    Private Sub CreateTrayText()
         Dim pass As String
         If _hidePassword OrElse _hidePasswordInTray Then
             pass = ""
@@ -97,7 +97,7 @@ ExitFor:
         With _trayIcon
             .Text = pass
         End With
-    End Function
+    End Sub
 
     ''' <summary>
     ''' Menu order is quick access items, a separator if there are any, one copy item per filled
@@ -204,7 +204,7 @@ ExitFor:
 
     Private Sub QuickAccessClick(ByVal sender As Object, ByVal e As EventArgs)
         ' Rebuilds the menu around the chosen item before listeners are told its title.
-        Dim kNoxItem As kNoxItem = _kNoxOM.GetkNoxItemFromGUID(CStr(sender.data))
+        Dim kNoxItem As kNoxItem = _kNoxOM.GetkNoxItemFromGUID(sender.data)
         UpdateTray(kNoxItem, _kNoxOM.QuickAccessItems)
         RaiseEvent QuickAccess(kNoxItem.Title)
     End Sub

@@ -58,7 +58,7 @@ Public Class kNoxPropertyPanel
             .Left = propLabelWidth + propLeft + 10
             .Width = Me.Width - propTextbox.Left - propTextBoxRightGap
             .Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right
-            .MaxLength = 250
+            .MaxLength = maxLength
             ' The GUID lets LeaveProperty listeners tell which property the box belongs to.
             .GUID = _kNoxItemProperty.GUID
         End With
@@ -87,8 +87,7 @@ Public Class kNoxPropertyPanel
                         .Anchor = AnchorStyles.Left Or AnchorStyles.Top Or AnchorStyles.Right
                         .AutoSize = True
                         .PasswordChar = "#"c
-                        .Enabled = False
-                        .MaxLength = 250
+                        .MaxLength = maxLength
                         .Tag = "Confirm"
                     End With
                     Me.Controls.Add(propConfirm)

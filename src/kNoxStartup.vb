@@ -30,7 +30,7 @@ Public Class kNoxStartup
         Application.EnableVisualStyles()
         Application.DoEvents()
 
-        Dim kNoxConfig As New kNoxConfig()
+        Dim kNoxConfig As kNoxConfig
 
         'Get user settings
         kNoxConfig = kNoxConfig.GetSettings
