@@ -37,7 +37,7 @@ Public Class frmDataFileManagement
 
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.DataFileManagementResult = DataFileOptionTypes.Cancel
         Me.Close()
 

@@ -135,7 +135,7 @@ Public Class frmkNoxConfig
         Me.Close()
     End Sub
 
-    Private Sub btTypeRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTypeRename.Click
+    Private Sub btnTypeRename_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTypeRename.Click
         Dim dlg As frmkNoxItemType
         dlg = New frmkNoxItemType(cmTypes.Current)
         dlg.ShowDialog()
